@@ -384,7 +384,7 @@ Module Module1
         SerialPort1.WriteLine(text)
     End Sub
 
-    Public SerialPort1 As New System.IO.Ports.SerialPort
+    Public SerialPort1 As New monoSerialPort
 
     Public Sub SerialPort1Open()
         If comPort = "" Then

@@ -346,7 +346,7 @@ Module Module1
                 text = SerialPort1.ReadLine()
                 Debug.Write(text.Replace(vbCr & vbCr, vbCr))
                 Select Case Mid(text, 1, 2)
-                    Case "R:", "W:", "H:", "E:"
+                    Case "R:", "W:", "H:", "E:", "s1", "s2", "s3", "s4", "s5"
                         Exit Do
                 End Select
                 If Elapsed(startTime) >= TIMEOUT_COMMAND Then

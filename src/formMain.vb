@@ -120,10 +120,25 @@ Public Class formMain
         buttonShortcut.Enabled = buttonNicola.Enabled
     End Sub
 
+    ''' <summary>
+    ''' Shows a dialog and waits until it has disposed itself, as every dialog here ends. Under Mono,
+    ''' ShowDialog leaves this window disabled after that, and a dialog that disposes itself in its
+    ''' Shown handler, as formShortcut does, stops the message loop.
+    ''' </summary>
+    Private Sub showForm(f As Form)
+        Enabled = False
+        f.Show(Me)
+        Do Until f.IsDisposed
+            Application.DoEvents()
+            System.Threading.Thread.Sleep(10)
+        Loop
+        Enabled = True
+    End Sub
+
     Private Sub showConnect(operation As operationType)
         reqOperation = operation
         Dim f As New formConnect
-        f.ShowDialog(Me)
+        showForm(f)
         If f.result = 1 Then readState()
     End Sub
 
@@ -144,7 +159,7 @@ Public Class formMain
 
     Private Sub buttonNicola_Click(sender As Object, e As EventArgs) Handles buttonNicola.Click
         Dim f As New formNicola
-        f.ShowDialog(Me)
+        showForm(f)
         readState()
     End Sub
 
@@ -153,7 +168,7 @@ Public Class formMain
         Try
             SerialPort1Open()
             Dim f As New formShortcut
-            f.ShowDialog(Me)
+            showForm(f)
             SerialPort1Close()
             readState()
         Catch ex As Exception

@@ -203,6 +203,7 @@ Public Class formNicola
             SerialPort1.ReadTimeout = 0                                     ' タイムアウトなし
             stopUserToggle = False
             Do While Not stopUserToggle                                     ' 停止指示待ち
+                w_ret = ""
                 Try
                     w_ret = SerialPort1.ReadLine                            ' 受信データ読み込み Write 50mS
                 Catch ex As TimeoutException

@@ -48,6 +48,11 @@ Public Class standIn
         ui.waitUntil(Function() log().Contains(text), "the stand-in to log " & text)
     End Sub
 
+    ''' <summary>Waits until the stand-in has logged this whole line the given number of times.</summary>
+    Public Sub waitLine(line As String, Optional times As Integer = 1)
+        ui.waitUntil(Function() log().Split(vbLf).Count(Function(l) l = line) >= times, "the stand-in to log " & line)
+    End Sub
+
     Public Function state() As String
         Return File.ReadAllText(stateFile)
     End Function
@@ -111,12 +116,17 @@ Public Module ui
                                      Catch ex As Exception
                                          failure = ex
                                      End Try
-                                     For Each f In forms().Reverse()
-                                         Try
-                                             f.BeginInvoke(New Action(AddressOf f.Close))
-                                         Catch
-                                         End Try
-                                     Next
+                                     ' The windows close one at a time, the newest first, so each dialog
+                                     ' returns to the window that opened it.
+                                     Try
+                                         Do While forms().Any()
+                                             Dim f = forms().Last()
+                                             act(f, AddressOf f.Close, False)
+                                             waitUntil(Function() Not forms().Contains(f), "a window to close", 90)
+                                         Loop
+                                     Catch ex As Exception
+                                         If failure Is Nothing Then failure = ex
+                                     End Try
                                  End Sub)
         driver.Start()
         If start Is Nothing Then Program.Main() Else start()
@@ -125,11 +135,13 @@ Public Module ui
     End Sub
 
     Private Function forms() As Form()
-        Try
-            Return Application.OpenForms.Cast(Of Form).ToArray()
-        Catch
-            Return New Form() {}
-        End Try
+        ' The collection can change while it is read from this thread; then it is read again.
+        Do
+            Try
+                Return Application.OpenForms.Cast(Of Form).ToArray()
+            Catch ex As InvalidOperationException
+            End Try
+        Loop
     End Function
 
     Public Sub waitUntil(condition As Func(Of Boolean), what As String, Optional seconds As Integer = 20)

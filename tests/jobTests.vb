@@ -14,6 +14,20 @@ Public Class jobTests
         Return Function() String.Join("|", main.listDevice.Items.Cast(Of String))
     End Function
 
+    ''' <summary>
+    ''' Opens formConnect with the button, picks the OS, takes the button that formConnect offers
+    ''' and waits for the result page.
+    ''' </summary>
+    Private Shared Function toResult(main As formMain, button As Button, os As Func(Of formConnect, RadioButton)) As formConnect
+        click(main, button)
+        Dim f = find(Of formConnect)()
+        act(f, Sub() os(f).Checked = True)
+        act(f, AddressOf f.buttonOK0.PerformClick)
+        act(f, AddressOf f.buttonOK1.PerformClick, False)
+        expect(f, Function() f.tabConnect.SelectedIndex, 3)
+        Return f
+    End Function
+
     <Fact>
     Sub a_second_start_stops_at_the_mutex()
         Dim release As New ManualResetEvent(False)
@@ -56,13 +70,8 @@ Public Class jobTests
             ui.run(Sub()
                        Dim main = loaded()
                        act(main, Sub() main.listDevice.SelectedIndex = 2)
-                       click(main, main.buttonPair)
-                       Dim f = find(Of formConnect)()
-                       act(f, Sub() f.radioOsAndroid.Checked = True)
-                       act(f, AddressOf f.buttonOK0.PerformClick)
-                       expect(f, Function() f.radioDev3.Checked, True)
-                       act(f, AddressOf f.buttonOK1.PerformClick, False)
-                       expect(f, Function() f.tabConnect.SelectedIndex, 3)
+                       Dim f = toResult(main, main.buttonPair, Function(c) c.radioOsAndroid)
+                       Assert.True(read(f, Function() f.radioDev3.Checked))
                        Assert.Equal("Connected!.", read(f, Function() f.textMes3.Text))
                        ' The JIS keyboard guide is for Japanese only.
                        Assert.False(read(f, Function() f.buttonWebJisKB.Visible))
@@ -78,12 +87,7 @@ Public Class jobTests
         Using adapter As New standIn(startTests.STATE)
             ui.run(Sub()
                        Dim main = loaded()
-                       click(main, main.buttonPair)
-                       Dim f = find(Of formConnect)()
-                       act(f, Sub() f.radioOsIOS.Checked = True)
-                       act(f, AddressOf f.buttonOK0.PerformClick)
-                       act(f, AddressOf f.buttonOK1.PerformClick, False)
-                       expect(f, Function() f.tabConnect.SelectedIndex, 3)
+                       Dim f = toResult(main, main.buttonPair, Function(c) c.radioOsIOS)
                        Assert.Equal("Failed in pairing.", read(f, Function() f.textMes3.Text))
                        Assert.Equal(0, read(f, Function() f.result))
                    End Sub)
@@ -98,14 +102,9 @@ Public Class jobTests
             ui.run(Sub()
                        Dim main = loaded()
                        act(main, Sub() main.listDevice.SelectedIndex = 3)
-                       click(main, main.buttonConnect)
-                       Dim f = find(Of formConnect)()
-                       act(f, Sub() f.radioOsWin.Checked = True)
-                       act(f, AddressOf f.buttonOK0.PerformClick)
+                       Dim f = toResult(main, main.buttonConnect, Function(c) c.radioOsWin)
                        ' Office PC goes to the first button that has no connection.
-                       expect(f, Function() f.radioDev3.Checked, True)
-                       act(f, AddressOf f.buttonOK1.PerformClick, False)
-                       expect(f, Function() f.tabConnect.SelectedIndex, 3)
+                       Assert.True(read(f, Function() f.radioDev3.Checked))
                        Assert.Equal("Connected!.", read(f, Function() f.textMes3.Text))
                        act(f, AddressOf f.buttonOK3.PerformClick)
                        expect(main, items(main), "Dev1 : Taro's iPhone|Dev2 : this PC via USB|Dev3 : Office PC|this PC via USB")
@@ -131,12 +130,7 @@ Public Class jobTests
             ui.run(Sub()
                        Dim main = loaded()
                        act(main, Sub() main.listDevice.SelectedIndex = 2)
-                       click(main, main.buttonConnect)
-                       Dim f = find(Of formConnect)()
-                       act(f, Sub() f.radioOsAndroid.Checked = True)
-                       act(f, AddressOf f.buttonOK0.PerformClick)
-                       act(f, AddressOf f.buttonOK1.PerformClick, False)
-                       expect(f, Function() f.tabConnect.SelectedIndex, 3)
+                       Dim f = toResult(main, main.buttonConnect, Function(c) c.radioOsAndroid)
                        Assert.Equal(0, read(f, Function() f.result))
                    End Sub)
             adapter.waitLine("< s1:failed")
@@ -270,12 +264,7 @@ Public Class jobTests
                 adapter.say("host AA:BB:CC:00:00:03 Hanako's Android")
                 ui.run(Sub()
                            Dim main = loaded()
-                           click(main, main.buttonPair)
-                           Dim f = find(Of formConnect)()
-                           act(f, Sub() f.radioOsAndroid.Checked = True)
-                           act(f, AddressOf f.buttonOK0.PerformClick)
-                           act(f, AddressOf f.buttonOK1.PerformClick, False)
-                           expect(f, Function() f.tabConnect.SelectedIndex, 3)
+                           Dim f = toResult(main, main.buttonPair, Function(c) c.radioOsAndroid)
                            Assert.Equal("接続しました！", read(f, Function() f.textMes3.Text))
                            Assert.True(read(f, Function() f.buttonWebJisKB.Visible))
                        End Sub,

@@ -30,7 +30,7 @@ Public Class standIn
                                                 End SyncLock
                                             End Sub
         proc.BeginOutputReadLine()
-        waitLog("usb2bt:")
+        ui.waitUntil(Function() log().StartsWith("usb2bt:"), "the stand-in to start")
     End Sub
 
     Public Sub say(line As String)
@@ -43,10 +43,6 @@ Public Class standIn
             Return String.Join(vbLf, lines)
         End SyncLock
     End Function
-
-    Public Sub waitLog(text As String)
-        ui.waitUntil(Function() log().Contains(text), "the stand-in to log " & text)
-    End Sub
 
     ''' <summary>Waits until the stand-in has logged this whole line the given number of times.</summary>
     Public Sub waitLine(line As String, Optional times As Integer = 1)

@@ -30,15 +30,17 @@ Public Class jobTests
 
     <Fact>
     Sub a_second_start_stops_at_the_mutex()
-        Dim release As New ManualResetEvent(False)
+        Dim release As New ManualResetEvent(False), owned As New ManualResetEvent(False)
         Dim holder As New Thread(Sub()
                                      Using m As New Mutex(False, "mutexUSB2BTPlus")
                                          m.WaitOne()
+                                         owned.Set()
                                          release.WaitOne()
                                          m.ReleaseMutex()
                                      End Using
                                  End Sub)
         holder.Start()
+        owned.WaitOne()
         Try
             ui.run(Sub()
                        Dim box = find("MessageBoxForm")

@@ -468,13 +468,14 @@ Module Module1
             End While
         Catch ex As Exception
             SerialPort1.ReadTimeout = ReadTimeoutBack
+            debuggingFlag = False
             MsgException(System.Reflection.MethodBase.GetCurrentMethod().Name, ex)
             formMain.checkException(ex)
         End Try
-        ' On a normal exit debuggingFlag is False by now, so SerialPort1Close really closes the
-        ' port.
+        ' debuggingFlag is False by now, after a normal exit or an error, so SerialPort1Close
+        ' really closes the port.
         SerialPort1.ReadTimeout = TIMEOUT_COMMAND
-        SerialPort1WriteLine("D0")
+        If SerialPort1.IsOpen Then SerialPort1WriteLine("D0")
         SerialPort1Close()
     End Sub
 

@@ -507,6 +507,7 @@ connectionDone:
 
         If tabBreak Then                                                                       ' 中断ならばフォームを破棄
             Dispose()
+            Exit Sub
         End If
         ' Moving to the result page runs its setup in SelectedIndexChanged.
         tabConnectIndex = 3
@@ -520,6 +521,7 @@ connectionDone:
         If reqOperation = operationType.onlyOS Then        '   OS選択のみのとき
             result = 1
             Dispose()
+            Exit Sub
         End If
         tabConnectIndex += 1
         tabConnect.SelectedIndex = CInt(tabConnectIndex)

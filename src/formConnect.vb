@@ -199,12 +199,12 @@ Public Class formConnect
     '  タブページの変更中に発生するイベント
     Private Sub tabConnect_Selecting(sender As Object, e As TabControlCancelEventArgs) Handles tabConnect.Selecting
 
-        ' Every user tab click is undone by resetting SelectedIndex to tabConnectIndex, so the
-        ' wizard moves only through the buttons and the connection result.
+        ' Every user tab click is cancelled unless it is tabConnectIndex, so the wizard moves only
+        ' through the buttons and the connection result.
         Debug.WriteLine(System.Reflection.MethodBase.GetCurrentMethod.Name)
 
         '  ユーザによる操作ではタブページを変更出来ないようにする
-        If tabConnect.SelectedIndex <> tabConnectIndex Then tabConnect.SelectedIndex = CInt(tabConnectIndex)
+        If e.TabPageIndex <> tabConnectIndex Then e.Cancel = True
     End Sub
 
     'タブページの変更後に発生するイベント
@@ -212,7 +212,7 @@ Public Class formConnect
 
         Debug.WriteLine(System.Reflection.MethodBase.GetCurrentMethod.Name)
         ' Page setup runs only when code has set tabConnectIndex before SelectedIndex. Any change
-        ' that doesn't match it, including one from the Selecting handler, is ignored here.
+        ' that doesn't match it is ignored here.
         If tabConnect.SelectedIndex <> tabConnectIndex Then Exit Sub                                              ' 表示中のページでなければ終了
 
         Select Case tabConnectIndex

@@ -130,7 +130,7 @@ Public Class formNicola
     ''' <remarks></remarks>
     Private Sub tabNicola_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tabNicola.SelectedIndexChanged
         Debug.WriteLine(System.Reflection.MethodInfo.GetCurrentMethod.Name)
-        ' Only act on the step the wizard moved to, not on the snap-back from Selecting.
+        ' Only act on the step the wizard moved to.
         If tabNicola.SelectedIndex <> tabnicolaIndex Then
             Return
         End If
@@ -231,10 +231,10 @@ Public Class formNicola
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub tabNicola_Selecting(sender As Object, e As TabControlCancelEventArgs) Handles tabNicola.Selecting
-        ' Selecting runs before the tab changes. Snapping back to tabnicolaIndex means tabs only
-        ' change through the wizard buttons.
-        If tabNicola.SelectedIndex <> tabnicolaIndex Then
-            tabNicola.SelectedIndex = tabnicolaIndex
+        ' Cancelling every page but tabnicolaIndex means tabs only change through the wizard
+        ' buttons.
+        If e.TabPageIndex <> tabnicolaIndex Then
+            e.Cancel = True
         End If
     End Sub
 

@@ -147,6 +147,8 @@ Public Class jobTests
                        click(main, main.buttonOS)
                        Dim f = find(Of formConnect)()
                        Assert.False(read(f, Function() f.buttonOK0.Enabled))
+                       act(f, Sub() f.tabConnect.SelectedIndex = 3)
+                       Assert.False(read(f, Function() f.TabPage3.Visible))
                        act(f, Sub() f.radioOsMAC.Checked = True)
                        act(f, AddressOf f.buttonOK0.PerformClick, False)
                        waitUntil(Function() Not Application.OpenForms.OfType(Of formConnect).Any(), "formConnect to close")
@@ -164,6 +166,9 @@ Public Class jobTests
                        Dim main = loaded()
                        click(main, main.buttonNicola)
                        Dim f = find(Of formNicola)()
+                       ' A click on another tab's header is refused until the wizard gets there.
+                       act(f, Sub() f.tabNicola.SelectedIndex = 2)
+                       Assert.False(read(f, Function() f.TabPage2.Visible))
                        act(f, Sub() f.radioUserToggle.Checked = True)
                        act(f, AddressOf f.buttonOK0.PerformClick)
                        ' No toggle key yet: FFFF shows as key 0.

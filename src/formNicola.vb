@@ -136,7 +136,10 @@ Public Class formNicola
         End If
         Select Case tabnicolaIndex
             Case 1  ' userToggle
-                ' The Thread object is created once with the form, so it is started only here.
+                ' The Thread object is created once with the form, so it is started only here. The
+                ' flag is cleared first, so that an OK or a close before the worker's loop still
+                ' stops it.
+                stopUserToggle = False
                 t_userToggleThread.Start()
             Case 2
                 ' labelMes is re-evaluated for the chosen mode each time tab 2 opens.
@@ -201,7 +204,6 @@ Public Class formNicola
             ' A zero timeout makes ReadLine throw at once when no line is ready. The loop
             ' therefore polls and checks stopUserToggle on every pass.
             SerialPort1.ReadTimeout = 0                                     ' タイムアウトなし
-            stopUserToggle = False
             Do While Not stopUserToggle                                     ' 停止指示待ち
                 w_ret = ""
                 Try

@@ -180,8 +180,18 @@ Public Class jobTests
                        expect(f, Function() f.labelMes.Visible, True)
                        act(f, AddressOf f.buttonOK2.PerformClick)
                        waitUntil(Function() devMode(0) = 4, "devMode(0) to be read back")
+
+                       ' OK on the key page before the worker has begun to watch still stops it.
+                       click(main, main.buttonNicola)
+                       f = find(Of formNicola)()
+                       act(f, AddressOf f.buttonOK0.PerformClick)
+                       act(f, AddressOf f.buttonOK1.PerformClick)
+                       adapter.waitLine("> H", 2)
+                       act(f, AddressOf f.buttonOK2.PerformClick)
+                       expect(main, Function() main.Enabled, True)
                    End Sub)
-            adapter.waitLine("> H")
+            ' Monitoring is re-armed once for the key report, and not again on each empty poll.
+            Assert.Equal(3, adapter.log().Split(vbLf).Count(Function(l) l = "> H4"))
             Assert.Contains("toggle 35", adapter.state())
             Assert.Contains("dev 1 1 4 FFFF", adapter.state())
         End Using

@@ -21,6 +21,8 @@ Public Class formShortcut
             End If
             Application.DoEvents()
         Loop
+        ' Dispose raises no FormClosing, so the timeout is put back here too.
+        SerialPort1.ReadTimeout = 10000
         Me.Dispose()
     End Sub
 

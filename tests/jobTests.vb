@@ -228,14 +228,25 @@ Public Class jobTests
                        Dim main = loaded()
                        Dim seen = ""
                        click(main, main.buttonDebug)
-                       adapter.waitLine("> R1")
-                       adapter.say("key 0004")
-                       waitUntil(Function()
-                                     seen &= debugText.take()
-                                     Return seen.Contains("R:key,0004")
-                                 End Function, "the key report")
-                       Assert.Contains("R:USB2BT,USB2BT-1A2B", seen)
-                       act(main, AddressOf main.buttonDebug.PerformClick)
+                       Try
+                           adapter.waitLine("> R1")
+                           adapter.say("key 0004")
+                           waitUntil(Function()
+                                         seen &= debugText.take()
+                                         Return seen.Contains("R:key,0004")
+                                     End Function, "the key report")
+                           Assert.Contains("R:USB2BT,USB2BT-1A2B", seen)
+                           ' A shortcut set while the monitor runs leaves the read timeout for the state read.
+                           debugText.take()
+                           click(main, main.buttonShortcut)
+                           adapter.waitLine("> H1")
+                           adapter.say("key 003A")
+                           waitUntil(Function() debugText.take().Contains("R:END"), "the state to be read again")
+                           act(main, AddressOf main.buttonDebug.PerformClick)
+                       Finally
+                           ' The loop runs inside the first click, so it is stopped even when a step fails.
+                           DebugStop()
+                       End Try
                        expect(main, Function() main.buttonDebug.Text, "Debug")
                    End Sub)
             adapter.waitLine("> D0")

@@ -191,7 +191,6 @@ Public Class formMain
         Catch ex As Exception
             ' DebugStart has shown its error already; only its closing write to a lost port gets here.
         End Try
-        DebugStop()
         buttonDebug.Text = "Debug"
     End Sub
 

@@ -1,19 +1,19 @@
 Module Program
     Sub Main()
         ' The name is system-wide, so a second process finds the mutex already owned and stops.
-        Dim objMxt As System.Threading.Mutex = New System.Threading.Mutex(False, "mutexUSB2BTPlus")
-        Dim bMutdex As Boolean = False
+        Dim objMutex As System.Threading.Mutex = New System.Threading.Mutex(False, "mutexUSB2BTPlus")
+        Dim bMutex As Boolean = False
 
         Try
             Try
                 'Mutexの所有権を要求する
-                bMutdex = objMxt.WaitOne(0, False)
+                bMutex = objMutex.WaitOne(0, False)
             Catch ex As System.Threading.AbandonedMutexException
                 '別のアプリケーションがMutexを解放しないで終了した場合
-                bMutdex = True
+                bMutex = True
             End Try
 
-            If bMutdex = False Then
+            If bMutex = False Then
                 '二重起動された時はアラート
                 MessageBox.Show("既に起動しています。Already running.")
                 Return
@@ -24,11 +24,11 @@ Module Program
             Application.Run(New formMain())
         Finally
             'Mutexを解放する
-            If bMutdex = True Then
+            If bMutex = True Then
                 ' Only the owner may release it; the Return above also passes through here.
-                objMxt.ReleaseMutex()
+                objMutex.ReleaseMutex()
             End If
-            objMxt.Close()
+            objMutex.Close()
         End Try
     End Sub
 End Module

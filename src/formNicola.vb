@@ -86,7 +86,7 @@ Public Class formNicola
     End Sub
 
     Private Sub buttonOK0_Click(sender As Object, e As EventArgs) Handles buttonOK0.Click
-        Dim w_per As Boolean = False                                    ' 戻り値 正常終了 true
+        Dim w_success As Boolean = False                                ' 戻り値 正常終了 true
 
         Try
             ' Shift the mode left one bit and keep the device's low bit. For example, Eisu (3)
@@ -99,7 +99,7 @@ Public Class formNicola
                 ' sent when the value is unchanged.
                 SerialPort1WriteLine("N" & apID + 1 & "," & Hex(w_mode))        ' NICOLAモード設定
             End If
-            w_per = True
+            w_success = True
         Catch ex As Exception
             MsgException(System.Reflection.MethodInfo.GetCurrentMethod.Name, ex)
         End Try
@@ -107,7 +107,7 @@ Public Class formNicola
         SerialPort1Close()
         ' The form closes when Off is chosen or the write failed. Otherwise the wizard goes on to
         ' a later tab.
-        If nicolaMode = nicolaType.Off Or Not w_per Then
+        If nicolaMode = nicolaType.Off Or Not w_success Then
             Me.Dispose()                        ' 設定終了
         Else
             ' 動作確認の遷移

@@ -11,12 +11,12 @@ Public Class formShortcut
         ' keeps calling DoEvents and the buttons can set reqEvent.
         SerialPort1.ReadTimeout = 0
         Do While Not reqEvent
-            Dim responce As String = ""
+            Dim response As String = ""
             Try
-                responce = SerialPort1.ReadLine
+                response = SerialPort1.ReadLine
             Catch ex As TimeoutException
             End Try
-            If Mid(responce, 1, 2) = "H:" Then
+            If Mid(response, 1, 2) = "H:" Then
                 Exit Do
             End If
             Application.DoEvents()

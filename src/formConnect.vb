@@ -414,7 +414,7 @@ Public Class formConnect
                 ' status loop. Only the 60 s timeout jumps straight to the result.
                 If Mid(s, 1, 3) = "s1:" Or Mid(s, 1, 3) = "s2:" Or Mid(s, 1, 3) = "s5:" Then Exit Do     ' s1 , s2 , s5:が返れば抜ける
 
-                If Elapsed(t) >= 60000 Then                                ' 60秒後にタイムアウト
+                If Elapsed(t) >= TIMEOUT_CONNECT Then                      ' 60秒後にタイムアウト
                     GoTo connectionDone
                 End If
                 Application.DoEvents()
@@ -483,7 +483,7 @@ Public Class formConnect
 
                 ' This is checked after each read returns, so a timeout can be noticed up to one
                 ' read timeout late.
-                If Elapsed(t) >= If(reqOperation = operationType.conSP, 90000, 60000) Then     ' 一定時間が経過したら抜ける
+                If Elapsed(t) >= If(reqOperation = operationType.conSP, TIMEOUT_SMARTPHONE, TIMEOUT_CONNECT) Then     ' 一定時間が経過したら抜ける
                     Exit Do
                 End If
                 If tabBreak Then
@@ -501,7 +501,7 @@ Public Class formConnect
 connectionDone:
         ' This also runs after the GoTo jumps, so the 10 s timeout is restored whether or not the
         ' status loop set 1 s.
-        SerialPort1.ReadTimeout = 10000
+        SerialPort1.ReadTimeout = TIMEOUT_COMMAND
         SerialPort1Close()
         mutex = False
 

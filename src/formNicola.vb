@@ -219,7 +219,7 @@ Public Class formNicola
             ' After stop UserToggle
             SerialPort1WriteLine("H")
             ' Restore the 10 s timeout for later serial use.
-            SerialPort1.ReadTimeout = 10000                         ' タイムアウト設定
+            SerialPort1.ReadTimeout = TIMEOUT_COMMAND                         ' タイムアウト設定
         Catch ex As Exception
             MsgException(System.Reflection.MethodInfo.GetCurrentMethod.Name, ex)
             SerialPort1Close()

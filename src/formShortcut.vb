@@ -22,7 +22,7 @@ Public Class formShortcut
             Application.DoEvents()
         Loop
         ' Dispose raises no FormClosing, so the timeout is put back here too.
-        SerialPort1.ReadTimeout = 10000
+        SerialPort1.ReadTimeout = TIMEOUT_COMMAND
         Me.Dispose()
     End Sub
 
@@ -41,7 +41,7 @@ Public Class formShortcut
             SerialPort1WriteLine("H")
             reqEvent = True
         End If
-        SerialPort1.ReadTimeout = 10000
+        SerialPort1.ReadTimeout = TIMEOUT_COMMAND
     End Sub
 
 End Class

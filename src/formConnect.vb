@@ -236,7 +236,7 @@ Public Class formConnect
                     ' Setting SelectedIndex re-enters this handler with index 1, which sets up the
                     ' device page.
                     tabConnectIndex += 1                              ' 次の画面へ
-                    tabConnect.SelectedIndex = CInt(tabConnectIndex)
+                    tabConnect.SelectedIndex = tabConnectIndex
                 End If
 
             Case 1                                                '   1.設定ボタンの確認
@@ -250,9 +250,9 @@ Public Class formConnect
                     End If
                 Else
                     If cultureJp Then
-                        textMes1.Text = "3. " + apName(CInt(apID)) + "を登録するUSB2BTのボタン (Dev番号) を選択して下さい。"
+                        textMes1.Text = "3. " + apName(apID) + "を登録するUSB2BTのボタン (Dev番号) を選択して下さい。"
                     Else
-                        textMes1.Text = "3. Please select a button of USB2BT to register " + apName(CInt(apID)) + "."
+                        textMes1.Text = "3. Please select a button of USB2BT to register " + apName(apID) + "."
                     End If
                 End If
 
@@ -429,7 +429,7 @@ Public Class formConnect
 
             Else
                 ' A USB target gets no status reply. Success is reported as soon as CUSB is sent.
-                If apName(CInt(apID)) = textEnableUSB Then         ' USBのとき
+                If apName(apID) = textEnableUSB Then               ' USBのとき
                     SerialPort1WriteLine("CUSB")
 
                     textMes3.Text = If(cultureJp, "接続しました！", "Connected!.")
@@ -437,7 +437,7 @@ Public Class formConnect
                     result = 1
                     GoTo connectionDone
                 Else
-                    SerialPort1WriteLine("C" + apBSSID(CInt(apID)))                ' 接続命令
+                    SerialPort1WriteLine("C" + apBSSID(apID))                      ' 接続命令
                 End If
             End If
             '   USB2BTからの接続状況を受け取る
@@ -446,8 +446,7 @@ Public Class formConnect
             ' once a second. It is set back to 10 s at connectionDone.
             SerialPort1.ReadTimeout = 1000
             Do
-                Dim s As String
-                s = SerialPort1ReadLineTimeout()
+                Dim s As String = SerialPort1ReadLineTimeout()
 
                 Select Case Mid(s, 1, 3)                                '  処理状況の表示
                     Case "s2:"
@@ -456,18 +455,15 @@ Public Class formConnect
                         ' whole connection.
                         t = getStartTime()
                         textMes2.Text = If(cultureJp, "接続中..", "Connecting..")
-                        Exit Select
 
                     Case "s3:"
                         t = getStartTime()
                         If reqOperation <> operationType.conSP Then
                             textMes2.Text = If(cultureJp, "ステップ５ 下記の画面でOKを押して下さい。", "STEP5 Please push OK on below menu.")
                         End If
-                        Exit Select
                     Case "s4:"
                         t = getStartTime()
                         textMes2.Text = If(cultureJp, "HID接続中..", "HID-connecting..")
-                        Exit Select
 
                     Case "s5:"
 
@@ -512,7 +508,7 @@ connectionDone:
         ' Moving to the result page runs its setup in SelectedIndexChanged.
         tabConnectIndex = 3
 
-        tabConnect.SelectedIndex = CInt(tabConnectIndex)
+        tabConnect.SelectedIndex = tabConnectIndex
 
     End Sub
 
@@ -524,7 +520,7 @@ connectionDone:
             Exit Sub
         End If
         tabConnectIndex += 1
-        tabConnect.SelectedIndex = CInt(tabConnectIndex)
+        tabConnect.SelectedIndex = tabConnectIndex
 
     End Sub
 

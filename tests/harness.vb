@@ -44,9 +44,14 @@ Public Class standIn
         End SyncLock
     End Function
 
+    ''' <summary>How many times the stand-in has logged this whole line.</summary>
+    Public Function timesLogged(line As String) As Integer
+        Return log().Split(vbLf).Count(Function(l) l = line)
+    End Function
+
     ''' <summary>Waits until the stand-in has logged this whole line the given number of times.</summary>
     Public Sub waitLine(line As String, Optional times As Integer = 1)
-        ui.waitUntil(Function() log().Split(vbLf).Count(Function(l) l = line) >= times, "the stand-in to log " & line)
+        ui.waitUntil(Function() timesLogged(line) >= times, "the stand-in to log " & line)
     End Sub
 
     Public Function state() As String

@@ -191,7 +191,7 @@ Public Class jobTests
                        expect(main, Function() main.Enabled, True)
                    End Sub)
             ' Monitoring is re-armed once for the key report, and not again on each empty poll.
-            Assert.Equal(3, adapter.log().Split(vbLf).Count(Function(l) l = "> H4"))
+            Assert.Equal(3, adapter.timesLogged("> H4"))
             Assert.Contains("toggle 35", adapter.state())
             Assert.Contains("dev 1 1 4 FFFF", adapter.state())
         End Using
